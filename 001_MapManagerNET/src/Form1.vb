@@ -44,7 +44,7 @@ Public Class Form1
 
 #Region "File menu Click"
     Private Sub FileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileToolStripMenuItem.Click
-        FolderBrowserDialog1.ShowDialog()
+        btn_browse_path_Click(sender, e)
     End Sub
 #End Region
 
@@ -700,10 +700,11 @@ Public Class Form1
 
         If external_files.Count = 0 Then Exit Sub
 
-        ' Keeps txt_Path up to and including its last backslash, so the search happens beside the
-        ' map folder. For example, "C:\UT\Maps" gives "C:\UT\" and then "C:\UT\system\". If
-        ' txt_Path ends in a backslash, the result is the map folder itself.
-        Search_path = Mid$(txt_Path.Text, 1, InStrRev(txt_Path.Text, "\"))
+        ' Keeps txt_Path up to and including its last directory separator ("\" on Windows, "/"
+        ' under Mono), so the search happens beside the map folder. For example, "C:\UT\Maps"
+        ' gives "C:\UT\" and then "C:\UT\system\". If txt_Path ends in a separator, the result is
+        ' the map folder itself.
+        Search_path = Mid$(txt_Path.Text, 1, InStrRev(txt_Path.Text, Path.DirectorySeparatorChar))
 
         System_Path = Search_path + "system\"
         UMaps_Path = Search_path + "maps\"
@@ -959,7 +960,7 @@ Public Class Form1
 
                             ze = New ZipEntry(Path.GetFileName(my_external_file.external_file_path))
                         Else
-                            ze = New ZipEntry(Mid(txt_Path.Text, 4) + "\" & my_external_file.external_file_path)
+                            ze = New ZipEntry(Mid(my_external_file.external_file_path, 4))
 
                         End If
 
@@ -1200,6 +1201,130 @@ Public Class Form1
 
     Private Sub BTN_Clear_redirects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_Clear_redirects.Click
         LB_files_upload_redirect.Items.Clear()
+    End Sub
+#End Region
+
+#Region "Add and remove files in my FTP lists"
+    Private Sub BTN_UT_ADD_Files_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_UT_ADD_Files.Click
+        add_files_to_list(LB_files_upload_ut)
+    End Sub
+
+    Private Sub BTN_Add_Files_Redirect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_Add_Files_Redirect.Click
+        add_files_to_list(LB_files_upload_redirect)
+    End Sub
+
+    Sub add_files_to_list(ByVal my_list As ListBox)
+        Dim my_dialog As New OpenFileDialog
+        Try
+            my_dialog.Multiselect = True
+            If my_dialog.ShowDialog() = DialogResult.OK Then my_list.Items.AddRange(my_dialog.FileNames)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            my_dialog.Dispose()
+        End Try
+    End Sub
+
+    Private Sub BTN_Remove_UT_file_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_Remove_UT_file.Click
+        If LB_files_upload_ut.SelectedIndex >= 0 Then LB_files_upload_ut.Items.RemoveAt(LB_files_upload_ut.SelectedIndex)
+    End Sub
+
+    Private Sub BTN_Remove_Redirect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_Remove_Redirect.Click
+        If LB_files_upload_redirect.SelectedIndex >= 0 Then LB_files_upload_redirect.Items.RemoveAt(LB_files_upload_redirect.SelectedIndex)
+    End Sub
+#End Region
+
+#Region "FTP my files"
+    Private Sub BTN_ftp_to_UT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_ftp_to_UT.Click
+        ftp_files(LB_files_upload_ut, TXT_UT_Server.Text.Trim, TXT_UT_Username.Text, Txt_ut_password.Text)
+    End Sub
+
+    Private Sub BTN_ftp_redirects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_ftp_redirects.Click
+        ftp_files(LB_files_upload_redirect, TXT_Redirect_Server.Text.Trim, TXT_Redirects_Username.Text, Txt_redirect_password.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Uploads each file of my_list under its own name into the folder that server names as an
+    ''' ftp:// address. A name that the folder already holds follows the Duplicate Files choice.
+    ''' </summary>
+    Sub ftp_files(ByVal my_list As ListBox, ByVal server As String, ByVal username As String, ByVal password As String)
+        Dim remote_files As List(Of String)
+        Dim remote_name As String
+        Dim my_client As New System.Net.WebClient
+        Try
+            Lbl_status.Text = ""
+            ProgressBar1.Minimum = 0
+            ProgressBar1.Maximum = my_list.Items.Count
+            ProgressBar1.Step = 1
+            ProgressBar1.Value = 0
+            ProgressBar1.Visible = True
+
+            my_client.Credentials = New System.Net.NetworkCredential(username, password)
+            remote_files = list_remote_files(server, username, password)
+            For Each local_file As String In my_list.Items
+                ProgressBar1.PerformStep()
+                remote_name = Path.GetFileName(local_file)
+                If remote_files.Contains(remote_name) Then
+                    If RB_NO_Overwrite.Checked Then Continue For
+                    If RB_Ask.Checked AndAlso MsgBox(remote_name + " is already on the server. Overwrite it?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Duplicate file") <> MsgBoxResult.Yes Then Continue For
+                End If
+                my_client.UploadFile(server.TrimEnd("/"c) + "/" + remote_name, local_file)
+            Next
+            Lbl_status.Text = "Finished FTP Files"
+            ProgressBar1.Visible = False
+
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            my_client.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The names in the server folder (an ftp:// address), from the server's name list.
+    ''' </summary>
+    Function list_remote_files(ByVal server As String, ByVal username As String, ByVal password As String) As List(Of String)
+        Dim request As System.Net.FtpWebRequest = System.Net.WebRequest.Create(server)
+        Dim remote_files As New List(Of String)
+        Dim line_of_text As String
+
+        request.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
+        request.Credentials = New System.Net.NetworkCredential(username, password)
+        Using response As System.Net.WebResponse = request.GetResponse(), file_reader As New StreamReader(response.GetResponseStream())
+            line_of_text = file_reader.ReadLine()
+            Do Until line_of_text Is Nothing
+                remote_files.Add(line_of_text)
+                line_of_text = file_reader.ReadLine()
+            Loop
+        End Using
+        Return remote_files
+    End Function
+#End Region
+
+#Region "Server Browser"
+    ''' <summary>
+    ''' Offers the two server addresses of the FTP Maps tab: the UT game server, then the redirect
+    ''' server.
+    ''' </summary>
+    Private Sub ComboBox1_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.DropDown
+        ComboBox1.Items.Clear()
+        ComboBox1.Items.Add(TXT_UT_Server.Text.Trim)
+        ComboBox1.Items.Add(TXT_Redirect_Server.Text.Trim)
+    End Sub
+
+    Private Sub BTN_Connect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTN_Connect.Click
+        Try
+            LB_Remote_Files.Items.Clear()
+            If ComboBox1.SelectedIndex = 1 Then
+                LB_Remote_Files.Items.AddRange(list_remote_files(ComboBox1.Text.Trim, TXT_Redirects_Username.Text, Txt_redirect_password.Text).ToArray)
+            Else
+                LB_Remote_Files.Items.AddRange(list_remote_files(ComboBox1.Text.Trim, TXT_UT_Username.Text, Txt_ut_password.Text).ToArray)
+            End If
+            Lbl_status.Text = "Connected to " + ComboBox1.Text
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+        End Try
     End Sub
 #End Region
 End Class
