@@ -78,7 +78,6 @@ Public Class FtpTests
                 form.TXT_Redirect_Server.Text = ftp.Address
                 form.TXT_Redirects_Username.Text = "mapper"
                 form.Txt_redirect_password.Text = "secret"
-                form.ComboBox1.GetType().GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.ComboBox1, {EventArgs.Empty})
                 Assert.Equal({"ftp://127.0.0.1:1/unused/", ftp.Address}, form.ComboBox1.Items.Cast(Of String))
                 form.ComboBox1.SelectedIndex = 1
                 UtFolder.Click(form.BTN_Connect)

@@ -1304,9 +1304,9 @@ Public Class Form1
 #Region "Server Browser"
     ''' <summary>
     ''' Offers the two server addresses of the FTP Maps tab: the UT game server, then the redirect
-    ''' server.
+    ''' server. They are filled in as the boxes change, since Mono opens no empty drop-down list.
     ''' </summary>
-    Private Sub ComboBox1_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.DropDown
+    Private Sub Server_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXT_UT_Server.TextChanged, TXT_Redirect_Server.TextChanged
         ComboBox1.Items.Clear()
         ComboBox1.Items.Add(TXT_UT_Server.Text.Trim)
         ComboBox1.Items.Add(TXT_Redirect_Server.Text.Trim)
