@@ -51,11 +51,14 @@ Public Class FtpTests
                 form.TXT_UT_Server.Text = ftp.Address
                 form.TXT_UT_Username.Text = "mapper"
                 form.Txt_ut_password.Text = "secret"
-                form.LB_files_upload_ut.Items.AddRange({ut.AddPackage("Maps", "New.unr"), ut.AddPackage("textures", "Kept.utx")})
+                form.LB_files_upload_ut.Items.AddRange({ut.AddPackage("Maps", "New.unr"), ut.AddPackage("Maps", "Removed.unr"), ut.AddPackage("textures", "Kept.utx")})
+                form.LB_files_upload_ut.SelectedIndex = 1
+                UtFolder.Click(form.BTN_Remove_UT_file)
                 UtFolder.Click(form.BTN_ftp_to_UT)
                 Assert.Equal("Finished FTP Files", form.Lbl_status.Text)
                 Assert.Equal("package New.unr", File.ReadAllText(Path.Combine(uploaded, "New.unr")))
                 Assert.Equal("on the server", File.ReadAllText(Path.Combine(uploaded, "Kept.utx")))
+                Assert.False(File.Exists(Path.Combine(uploaded, "Removed.unr")))
 
                 form.TXT_Redirect_Server.Text = ftp.Address
                 form.TXT_Redirects_Username.Text = "mapper"
