@@ -80,6 +80,11 @@ Public Class UtMapsTabTests
                 UtFolder.Click(form.Btn_add_to_ignore)
                 Assert.Equal({"Engine.u", "Missing.?"}, File.ReadAllLines("utfiles.txt").Where(Function(line) line <> ""))
                 Assert.Equal({"Cannot find file Other.?"}, UtFolder.Items(form.LB_Other))
+
+                ' Once the map's last package is ignored, Other File(s) is empty, not the ignore list.
+                form.LB_Other.SelectedItem = "Cannot find file Other.?"
+                UtFolder.Click(form.Btn_add_to_ignore)
+                Assert.Empty(form.LB_Other.Items)
             End Using
         End Using
     End Sub
@@ -90,8 +95,12 @@ Public Class UtMapsTabTests
             ut.AddMap("CTF-Test.unr", "LocalCode", "Tex", "Missing")
             ut.AddPackage("Maps", "LocalCode.u")
             ut.AddPackage("textures", "Tex.utx")
+            ut.AddMap("DM-Beta.unr")
+            ut.AddMap("DM-Eps.unr", "DM-Beta")
             Using form As Form1 = ut.OpenForm()
-                Dim source As String = Mid(ut.Root, 4)
+                form.LB_Maps.SelectedItem = "CTF-Test.unr"
+                ' "As Source" entries are the source paths less their root ("/" here, "C:\" on Windows).
+                Dim source As String = ut.Root.Substring(Path.GetPathRoot(ut.Root).Length)
                 Dim layouts As New Dictionary(Of RadioButton, String()) From {
                     {form.zip_option_1, {"Maps/CTF-Test.unr", "System/LocalCode.u", "Textures/Tex.utx"}},
                     {form.zip_option_2, {"CTF-Test.unr", "LocalCode.u", "Tex.utx"}},
@@ -105,6 +114,14 @@ Public Class UtMapsTabTests
                     End Using
                 Next
                 Assert.Equal("Zipping Complete", form.Lbl_status.Text)
+
+                ' A package that is itself a map goes under Maps\ as the map does.
+                form.LB_Maps.SelectedItem = "DM-Eps.unr"
+                form.zip_option_1.Checked = True
+                UtFolder.Click(form.btn_zip_up_files)
+                Using zip As New ZipFile(Path.Combine(form.txt_zip_path.Text, "DM-Eps.zip"))
+                    Assert.Equal({"Maps/DM-Eps.unr", "Maps/DM-Beta.unr"}, zip.Cast(Of ZipEntry).Select(Function(entry) entry.Name.Replace("\", "/")))
+                End Using
             End Using
         End Using
     End Sub

@@ -698,6 +698,7 @@ Public Class Form1
         Dim Mystring As String
 
 
+        LB_Other.Items.Clear()
         If external_files.Count = 0 Then Exit Sub
 
         ' Keeps txt_Path up to and including its last directory separator ("\" on Windows, "/"
@@ -713,7 +714,6 @@ Public Class Form1
         Music_Path = Search_path + "music\"
 
         Try
-            LB_Other.Items.Clear()
             For i = 0 To external_files.Count - 1
 
                 file_found = False
@@ -916,9 +916,9 @@ Public Class Form1
                     ze = New ZipEntry(Path.GetFileName(filename))
                 Else
 
-                    ' "As Source" drops the first three characters of the map path, a drive prefix
-                    ' such as "C:\". "C:\UT\Maps" becomes "UT\Maps".
-                    ze = New ZipEntry(Mid(txt_Path.Text, 4) + "\" & filename)
+                    ' "As Source" drops the root of the map path, a drive prefix such as "C:\" on
+                    ' Windows or "/" under Mono. "C:\UT\Maps" becomes "UT\Maps".
+                    ze = New ZipEntry(Mid(txt_Path.Text, Path.GetPathRoot(txt_Path.Text).Length + 1) + "\" & filename)
                 End If
 
             End If
@@ -953,6 +953,8 @@ Public Class Form1
                                 ze = New ZipEntry("Sounds" + "\" & Path.GetFileName(my_external_file.external_file_path))
                             Case "umx"
                                 ze = New ZipEntry("Music" + "\" & Path.GetFileName(my_external_file.external_file_path))
+                            Case "unr"
+                                ze = New ZipEntry("Maps" + "\" & Path.GetFileName(my_external_file.external_file_path))
                         End Select
 
                     Else
@@ -960,7 +962,7 @@ Public Class Form1
 
                             ze = New ZipEntry(Path.GetFileName(my_external_file.external_file_path))
                         Else
-                            ze = New ZipEntry(Mid(my_external_file.external_file_path, 4))
+                            ze = New ZipEntry(Mid(my_external_file.external_file_path, Path.GetPathRoot(my_external_file.external_file_path).Length + 1))
 
                         End If
 
