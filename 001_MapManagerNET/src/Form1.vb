@@ -212,6 +212,7 @@ Public Class Form1
 
         'Close Reg Keys
         sk2.Close()
+        sk1.Close()
     End Sub
 #End Region
 
@@ -250,6 +251,7 @@ Public Class Form1
             If regval <> "" Then
                 Txt_UT_Path.Text = regval
             End If
+            sk2.Close()
 
 
         End If
@@ -495,7 +497,8 @@ Public Class Form1
 
         Catch ex As Exception
 
-            MsgBox(ex.ToString)
+            ' A failed read goes to read_import_table's Catch, which stops the table there.
+            Throw
 
         Finally
 
@@ -526,7 +529,7 @@ Public Class Form1
 
         Catch ex As Exception
 
-            MsgBox(ex.ToString)
+            Throw
 
         Finally
 
@@ -544,7 +547,7 @@ Public Class Form1
 
             ' The three reads must run in this order. The header gives the offsets and counts, and
             ' the import table indexes into the name table.
-            If LB_Maps.SelectedItem <> "No Maps found" Then
+            If LB_Maps.SelectedItem IsNot Nothing AndAlso LB_Maps.SelectedItem <> "No Maps found" Then
                 filename = LB_Maps.SelectedItem.ToString
                 ' step through all my functions and fill the screen textboxes
                 read_map_file_header()
@@ -612,7 +615,7 @@ Public Class Form1
 
                 If result = MsgBoxResult.Yes Then
 
-                    System.IO.File.Create("utfiles.txt")
+                    System.IO.File.Create("utfiles.txt").Close()
                     Exit Sub
                 End If
 
@@ -988,6 +991,12 @@ Public Class Form1
 
             MsgBox(ex.ToString)
 
+        Finally
+
+            ' Closing again is harmless, so after an error the package and the zip are released too.
+            If Fs IsNot Nothing Then Fs.Close()
+            myzipsoutput.Close()
+
         End Try
     End Sub
 #End Region
@@ -1008,7 +1017,7 @@ Public Class Form1
 
             If chk_debug.Checked Then MsgBox(my_stringy)
 
-            My.Computer.FileSystem.WriteAllText(application_path + "utfiles.txt", ControlChars.NewLine + my_stringy, True)
+            My.Computer.FileSystem.WriteAllText("utfiles.txt", ControlChars.NewLine + my_stringy, True)
             ' The ignore list is reloaded and re-sorted before the file list is rebuilt. The
             ' binary search in store_external_files depends on that sort.
             read_ignore_files()
