@@ -801,20 +801,20 @@ Public Class Form1
 
 #Region "show_those_files"
     Sub show_those_files()
-        Dim my_index As ExternalFilesTable
+        Dim my_external_file As ExternalFilesTable
         Try
             LB_Other.Items.Clear()
 
 
-            For Each my_index In external_files
-                If my_index.external_file_path <> "" Then
-                    LB_Other.Items.Add(my_index.external_file_path)
+            For Each my_external_file In external_files
+                If my_external_file.external_file_path <> "" Then
+                    LB_Other.Items.Add(my_external_file.external_file_path)
                 Else
                     ' Btn_add_to_ignore_Click recognises this exact prefix and strips it to get
                     ' the name.
-                    LB_Other.Items.Add("Cannot find file " & my_index.external_file_name & ".?")
+                    LB_Other.Items.Add("Cannot find file " & my_external_file.external_file_name & ".?")
                 End If
-            Next my_index
+            Next my_external_file
 
 
         Catch ex As Exception
@@ -1171,7 +1171,7 @@ Public Class Form1
     ''' <summary>
     ''' Lists the folder again on every keystroke in the partial search box.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txt_psearch.TextChanged
+    Private Sub Txt_psearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txt_psearch.TextChanged
         Get_UT_Maps()
     End Sub
 #End Region
