@@ -82,7 +82,7 @@ Public Class Form1
                 ' The filter prefix, the partial search text and the extension make one pattern.
                 ' For example, "CTF" and "face" give "CTF*face*.unr", and "All" gives
                 ' "**face*.unr".
-                aryFi = di.GetFiles(str_filter + "*" + Txt_psearch.Text.ToString.Trim + "*.unr")
+                aryFi = di.GetFiles(str_filter + "*" + Txt_psearch.Text.Trim + "*.unr")
                 For Each fi In aryFi
                     FileString = fi.Name
                     LB_Maps.Items.Add(FileString)
@@ -183,7 +183,7 @@ Public Class Form1
         End If
         ' Redirects need ucc.exe under the UT path's system folder. Btn_browse_ut_path_Click turns
         ' the button back on when it is found.
-        If Not System.IO.File.Exists(Txt_UT_Path.Text.ToString + "\system\ucc.exe") Then
+        If Not System.IO.File.Exists(Txt_UT_Path.Text + "\system\ucc.exe") Then
             btn_create_redirects.Enabled = False
         End If
 
@@ -401,14 +401,14 @@ Public Class Form1
 
                 ' The compact values are indexes into Name_Array, so read_name_table must run
                 ' before this method.
-                Pname = Name_Array(read_compact_integer_from_file(file_position).ToString())
+                Pname = Name_Array(read_compact_integer_from_file(file_position))
                 file_position = new_file_position
-                Cname = Name_Array(read_compact_integer_from_file(file_position).ToString())
+                Cname = Name_Array(read_compact_integer_from_file(file_position))
                 file_position = new_file_position
-                IFlag = read_integer_from_file(file_position).ToString()
+                IFlag = read_integer_from_file(file_position)
                 file_position = new_file_position
 
-                Oname = Name_Array(read_compact_integer_from_file(file_position).ToString())
+                Oname = Name_Array(read_compact_integer_from_file(file_position))
                 file_position = new_file_position
                 import.CPName = Pname
                 import.CNName = Cname
@@ -601,7 +601,7 @@ Public Class Form1
 
                 Finally
 
-                    If (file_reader IsNot Nothing) Then DirectCast(file_reader, IDisposable).Dispose()
+                    If (file_reader IsNot Nothing) Then file_reader.Dispose()
 
                 End Try
 
@@ -656,14 +656,14 @@ Public Class Form1
 
                     If my_search_index < 0 And chk_ignore_files.Checked = True Then
                         'write unique files to the array
-                        external_file_instance.external_file_name = import.ONName.ToString
+                        external_file_instance.external_file_name = import.ONName
                         external_file_instance.external_file_path = ""
                         external_files.Insert(List_counter, external_file_instance)
                         List_counter += 1
                     End If
                     If chk_ignore_files.Checked = False Then
                         'write files to the array
-                        external_file_instance.external_file_name = import.ONName.ToString
+                        external_file_instance.external_file_name = import.ONName
                         external_file_instance.external_file_path = ""
                         external_files.Insert(List_counter, external_file_instance)
                         List_counter += 1
@@ -698,7 +698,6 @@ Public Class Form1
         Dim el_F As ExternalFilesTable
         Dim i As Integer
         Dim file_found As Boolean
-        Dim Mystring As String
 
 
         LB_Other.Items.Clear()
@@ -723,7 +722,6 @@ Public Class Form1
 
                 ' if files in the current map dir
                 el_F = external_files(i)
-                Mystring = el_F.external_file_name.Trim()
 
                 ' Each check that finds a file overwrites the path from earlier checks, so the
                 ' last match wins. The game subfolders are checked after the map folder and take
@@ -946,7 +944,7 @@ Public Class Form1
                     Fs.Read(buffer, 0, buffer.Length)
                     If zip_option_1.Checked Then
 
-                        Dim my_Extension = Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), ".") + 1)
+                        Dim my_Extension = Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, ".") + 1)
                         Select Case my_Extension
                             Case "u"
                                 ze = New ZipEntry("System" + "\" & Path.GetFileName(my_external_file.external_file_path))
@@ -1077,7 +1075,7 @@ Public Class Form1
 
 
         Try
-            If Not System.IO.File.Exists(Txt_UT_Path.Text.ToString + "\system\ucc.exe") Then
+            If Not System.IO.File.Exists(Txt_UT_Path.Text + "\system\ucc.exe") Then
                 MessageBox.Show("File " + Chr(34) + "system\ucc.exe" + Chr(34) + " not found. Please select the UT folder")
                 Exit Sub
             End If
@@ -1086,21 +1084,21 @@ Public Class Form1
             ' Runs the game's compressor, waits up to 100000 ms (100 seconds), and keeps it
             ' minimized. It writes the compressed file next to the source with ".uz" appended, for
             ' example "CTF-Face.unr.uz".
-            i = Shell(Chr(34) + Txt_UT_Path.Text.ToString + "\system\ucc.exe" + Chr(34) + " compress " + Chr(34) + txt_Path.Text + "\" + LB_Maps.SelectedItem.ToString + Chr(34), AppWinStyle.MinimizedNoFocus, True, 100000)
+            i = Shell(Chr(34) + Txt_UT_Path.Text + "\system\ucc.exe" + Chr(34) + " compress " + Chr(34) + txt_Path.Text + "\" + LB_Maps.SelectedItem.ToString + Chr(34), AppWinStyle.MinimizedNoFocus, True, 100000)
 
             ' File.Move throws when the target already exists, so any old redirect file is deleted
             ' first.
-            If System.IO.File.Exists(txt_redirects_path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz") Then System.IO.File.Delete(txt_redirects_path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz")
-            System.IO.File.Move(txt_Path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz", txt_redirects_path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz")
+            If System.IO.File.Exists(txt_redirects_path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz") Then System.IO.File.Delete(txt_redirects_path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz")
+            System.IO.File.Move(txt_Path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz", txt_redirects_path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz")
 
             For Each my_external_file In external_files
                 If Not my_external_file.external_file_path = "" Then
                     ProgressBar1.PerformStep()
-                    i = Shell(Chr(34) + Txt_UT_Path.Text.ToString + "\system\ucc.exe" + Chr(34) + " compress " + Chr(34) + my_external_file.external_file_path + Chr(34), AppWinStyle.MinimizedNoFocus, True, 100000)
+                    i = Shell(Chr(34) + Txt_UT_Path.Text + "\system\ucc.exe" + Chr(34) + " compress " + Chr(34) + my_external_file.external_file_path + Chr(34), AppWinStyle.MinimizedNoFocus, True, 100000)
                     ' The redirect name is the package file name after the last backslash, plus
                     ' ".uz".
-                    If System.IO.File.Exists(txt_redirects_path.Text.ToString + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), "\") + 1) + ".uz") Then System.IO.File.Delete(txt_redirects_path.Text.ToString + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), "\") + 1) + ".uz")
-                    System.IO.File.Move(my_external_file.external_file_path + ".uz", txt_redirects_path.Text.ToString + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), "\") + 1) + ".uz")
+                    If System.IO.File.Exists(txt_redirects_path.Text + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, "\") + 1) + ".uz") Then System.IO.File.Delete(txt_redirects_path.Text + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, "\") + 1) + ".uz")
+                    System.IO.File.Move(my_external_file.external_file_path + ".uz", txt_redirects_path.Text + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, "\") + 1) + ".uz")
                 End If
             Next
             Lbl_status.Text = "Finished Creating Redirects"
@@ -1155,7 +1153,7 @@ Public Class Form1
             FolderBrowserDialog1.ShowDialog()
             Txt_UT_Path.Text = FolderBrowserDialog1.SelectedPath
             If Txt_UT_Path.Text <> "" Then write_reg_key()
-            If Not System.IO.File.Exists(Txt_UT_Path.Text.ToString + "\system\ucc.exe") Then
+            If Not System.IO.File.Exists(Txt_UT_Path.Text + "\system\ucc.exe") Then
                 btn_create_redirects.Enabled = False
             Else
                 btn_create_redirects.Enabled = True
@@ -1185,14 +1183,14 @@ Public Class Form1
 
             ' Redirect files are queued only if they already exist in the redirects folder, so
             ' redirects must be created before this step.
-            If System.IO.File.Exists(txt_redirects_path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz") Then LB_files_upload_redirect.Items.Add(txt_redirects_path.Text.ToString + "\" + LB_Maps.SelectedItem.ToString + ".uz")
+            If System.IO.File.Exists(txt_redirects_path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz") Then LB_files_upload_redirect.Items.Add(txt_redirects_path.Text + "\" + LB_Maps.SelectedItem.ToString + ".uz")
             For Each my_external_file In external_files
                 If Not my_external_file.external_file_path = "" Then
                     ProgressBar1.PerformStep()
                     LB_files_upload_ut.Items.Add(my_external_file.external_file_path)
                 End If
 
-                If System.IO.File.Exists(txt_redirects_path.Text.ToString + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), "\") + 1) + ".uz") Then LB_files_upload_redirect.Items.Add(txt_redirects_path.Text.ToString + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path.ToString(), "\") + 1) + ".uz")
+                If System.IO.File.Exists(txt_redirects_path.Text + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, "\") + 1) + ".uz") Then LB_files_upload_redirect.Items.Add(txt_redirects_path.Text + "\" + Mid$(my_external_file.external_file_path, InStrRev(my_external_file.external_file_path, "\") + 1) + ".uz")
             Next
 
             Lbl_status.Text = "Map " + LB_Maps.SelectedItem.ToString + " added"
