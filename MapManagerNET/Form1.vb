@@ -330,7 +330,7 @@ Public Class Form1
             ' Each name entry is a length byte, then that many characters including the
             ' terminator, then 4 bytes of flags. A length byte of 5 reads 4 characters, skips 1,
             ' then reads the flags, for 10 bytes in all.
-            reader.BaseStream.Seek(NameOffset, 0)
+            reader.BaseStream.Seek(NameOffset, SeekOrigin.Begin)
             For i = 0 To NameCount - 1
                 name = ""
                 Dim NameLen As Integer = reader.ReadByte
@@ -367,7 +367,7 @@ Public Class Form1
 
             LB_Other.Items.Clear()
 
-            reader.BaseStream.Seek(ExportOffset, 0)
+            reader.BaseStream.Seek(ExportOffset, SeekOrigin.Begin)
 
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -446,7 +446,7 @@ Public Class Form1
         Dim iSignExtend As Boolean
         Dim CompactInt As New CompactInteger(bytes)
         Try
-            reader.BaseStream.Seek(file_position, 0)
+            reader.BaseStream.Seek(file_position, SeekOrigin.Begin)
             iBytes = reader.ReadByte()
 
             For i = 0 To 4
@@ -522,7 +522,7 @@ Public Class Form1
         Dim lli As Integer
         Try
 
-            reader.BaseStream.Seek(file_position, 0)
+            reader.BaseStream.Seek(file_position, SeekOrigin.Begin)
             lli = reader.ReadInt32
             new_file_position = reader.BaseStream.Position
             Return lli
@@ -886,8 +886,7 @@ Public Class Form1
         Dim buffer() As Byte
         Dim ze As ZipEntry
 
-        ' 9 is the highest deflate level SharpZipLib accepts.
-        myzipsoutput.SetLevel(9)
+        myzipsoutput.SetLevel(Compression.Deflater.BEST_COMPRESSION)
         Try
 
             Fs = File.OpenRead(txt_Path.Text + "\" + filename)
