@@ -300,9 +300,9 @@ Public Class Form1
             ExportCount = reader.ReadInt32
             ExportOffset = reader.ReadInt32
             ImportCount = reader.ReadInt32
-            LB_Other.Items.Add("ImportCount :" + Hex(ImportCount.ToString))
+            LB_Other.Items.Add("ImportCount :" + Hex(ImportCount))
             ImportOffset = reader.ReadInt32
-            LB_Other.Items.Add("ImportOffset :" + Hex(ImportOffset.ToString))
+            LB_Other.Items.Add("ImportOffset :" + Hex(ImportOffset))
 
 
         Catch ex As Exception
@@ -339,7 +339,7 @@ Public Class Form1
                 Next
                 reader.ReadChar()
                 Dim NameFlags As Integer = reader.ReadInt32
-                Hex(NameFlags.ToString)
+                Hex(NameFlags)
 
                 Name_Array(i) = name.Trim
 
